@@ -273,7 +273,7 @@ Public Class OP_BillRefund
                 If dt.Rows.Count > 0 Then
                     ddlSwipe.DataSource = dt
                     ddlSwipe.DataTextField = "Swc_Desc"
-                    ddlSwipe.DataValueField = "Bkc_Code"
+                    ddlSwipe.DataValueField = "Sw_Code"
                     ddlSwipe.DataBind()
                 End If
                 ddlSwipe.Items.Insert(0, New ListItem("--Select--", "0"))

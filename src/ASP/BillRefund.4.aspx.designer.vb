@@ -11,15 +11,6 @@ Namespace ASP
     Partial Public Class op_billrefund_aspx
         Inherits Global.OP_BillRefund
 
-        '''<summary>
-        '''gvBillRefund control.
-        '''</summary>
-        '''<remarks>
-        '''Auto-generated field.
-        '''To modify move field declaration from designer file to code-behind file.
-        '''</remarks>
-        Protected WithEvents gvBillRefund As Global.System.Web.UI.WebControls.GridView
-
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control64(ByVal __ctrl As TableItemStyle)
             __ctrl.HorizontalAlign = HorizontalAlign.Center

@@ -6,52 +6,6 @@ Namespace ASP
 Partial Public Class op_billrefund_aspx
     Inherits Global.OP_BillRefund
 
-    Protected WithEvents cardnoPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txttotalsettle As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtchqnoPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtcardnmPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents lblretnamt As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    Protected WithEvents txtreturnamt As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtchqdatePOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtexpdatePOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtaccnoPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtauthcodePOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txtbanknmPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents ddlBank As Global.System.Web.UI.WebControls.DropDownList
-
-    Protected WithEvents ddlSwipe As Global.System.Web.UI.WebControls.DropDownList
-
-    Protected WithEvents btnok As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    Protected WithEvents hidBalanceAvailable As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-    Protected WithEvents popupdate As Global.System.Web.UI.UpdatePanel
-
-    Protected WithEvents btnRefund As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    Protected WithEvents btnReprint As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    Protected WithEvents txtfdate As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents txttdate As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    Protected WithEvents SearchbillBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    Protected WithEvents btnClearSearch As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
-
     <DebuggerNonUserCode()>
     Private Function __BuildControlcardnoPOP() As HtmlInputText
         Dim ctrl As New HtmlInputText()
@@ -237,7 +191,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                Patient Payable :" & vbCrLf & "                "))
         Dim txtpatpayPOPControl As HtmlInputText = __BuildControltxtpatpayPOP()
         parser.AddParsedSubObject(txtpatpayPOPControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(13319, 1002, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5198, 534, True))
         Dim txtcashPOPControl As HtmlInputText = __BuildControltxtcashPOP()
         parser.AddParsedSubObject(txtcashPOPControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
@@ -246,7 +200,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
         Dim txtcreditPOPControl As HtmlInputText = __BuildControltxtcreditPOP()
         parser.AddParsedSubObject(txtcreditPOPControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14321, 279, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5732, 306, True))
         Dim txtcashsettleControl As HtmlInputText = __BuildControltxtcashsettle()
         parser.AddParsedSubObject(txtcashsettleControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                Bank Payment" & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
@@ -255,7 +209,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                Card No." & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
         Dim cardnoPOPControl As HtmlInputText = __BuildControlcardnoPOP()
         parser.AddParsedSubObject(cardnoPOPControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14600, 280, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6038, 308, True))
         Dim txttotalsettleControl As HtmlInputText = __BuildControltxttotalsettle()
         parser.AddParsedSubObject(txttotalsettleControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                Cheque/DD No." & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
@@ -276,13 +230,13 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                Expiry Date" & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
         Dim txtexpdatePOPControl As HtmlInputText = __BuildControltxtexpdatePOP()
         parser.AddParsedSubObject(txtexpdatePOPControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14880, 416, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6346, 379, True))
         Dim txtaccnoPOPControl As HtmlInputText = __BuildControltxtaccnoPOP()
         parser.AddParsedSubObject(txtaccnoPOPControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                Auth. Code" & vbCrLf & "                            </td>" & vbCrLf & "                            <td>" & vbCrLf & "                                "))
         Dim txtauthcodePOPControl As HtmlInputText = __BuildControltxtauthcodePOP()
         parser.AddParsedSubObject(txtauthcodePOPControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15296, 409, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6725, 368, True))
         Dim txtbanknmPOPControl As HtmlInputText = __BuildControltxtbanknmPOP()
         parser.AddParsedSubObject(txtbanknmPOPControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
@@ -393,7 +347,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
         Dim updatePanelControl As UpdatePanel = __BuildControlUpdatePanel1()
         parser.AddParsedSubObject(updatePanelControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15705, 276, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7093, 248, True))
         Dim txtreasonControl As TextBox = __BuildControltxtreason()
         parser.AddParsedSubObject(txtreasonControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    " & vbCrLf & "                </td>" & vbCrLf & "            </tr>" & vbCrLf & "            <tr>" & vbCrLf & "                <td width=""20%"">" & vbCrLf & "                    Authority" & vbCrLf & "                </td>" & vbCrLf & "                <td>" & vbCrLf & "                    "))
@@ -402,13 +356,13 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </td>" & vbCrLf & "            </tr>" & vbCrLf & "        </table>" & vbCrLf & "    </div>" & vbCrLf & "    " & vbCrLf & "    <div title=""Payment Mode"" id=""divpaymode"">" & vbCrLf & "        "))
         Dim popupdateControl As UpdatePanel = __BuildControlpopupdate()
         parser.AddParsedSubObject(popupdateControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15981, 283, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7341, 242, True))
         Dim btnRefundControl As HtmlInputButton = __BuildControlbtnRefund()
         parser.AddParsedSubObject(btnRefundControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </td>" & vbCrLf & "                </tr>" & vbCrLf & "                <tr>" & vbCrLf & "                    <td>" & vbCrLf & "                        Reprint bill with Balance Amount" & vbCrLf & "                    </td>" & vbCrLf & "                    <td>" & vbCrLf & "                        "))
         Dim btnReprintControl As HtmlInputButton = __BuildControlbtnReprint()
         parser.AddParsedSubObject(btnReprintControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16264, 363, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7583, 189, True))
         Dim txtfdateControl As HtmlInputText = __BuildControltxtfdate()
         parser.AddParsedSubObject(txtfdateControl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            To" & vbCrLf & "            "))
@@ -420,7 +374,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
         Dim btnClearSearchControl As HtmlInputButton = __BuildControlbtnClearSearch()
         parser.AddParsedSubObject(btnClearSearchControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16627, 271, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7772, 285, True))
         Return ctrl
     End Function
 
@@ -435,51 +389,51 @@ Partial Public Class op_billrefund_aspx
     End Sub
 
     Private Sub __Render__control1(writer As HtmlTextWriter, parameterContainer As Control)
-        Me.WriteUTF8ResourceString(writer, 16898, 22001, False)
+        Me.WriteUTF8ResourceString(writer, 8057, 3548, False)
         writer.Write(setsearchvalueBtn.ClientID)
-        Me.WriteUTF8ResourceString(writer, 38899, 716, True)
+        Me.WriteUTF8ResourceString(writer, 11605, 307, True)
         writer.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("refflag")))
         writer.Write("' == '1') {" & vbCrLf & "                            window.parent.$(""#CallingPageDiv"").attr('src', ""../OP/ConsolidateRefund.aspx?from=OPRef&opno="" + $(""#hdnopno"").val() + ""&opddate="" + $(""#hdnopddate"").val() + ""&reftype="" + '")
         writer.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("reftype")))
-        Me.WriteUTF8ResourceString(writer, 39615, 320, True)
+        Me.WriteUTF8ResourceString(writer, 11912, 235, True)
         writer.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("reftype")))
-        Me.WriteUTF8ResourceString(writer, 39935, 790, True)
+        Me.WriteUTF8ResourceString(writer, 12147, 1301, True)
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 40725, 1512, True)
+        Me.WriteUTF8ResourceString(writer, 13448, 112, True)
         writer.Write(DateTime.Now.AddDays(-10.0R).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture))
         writer.Write("';" & vbCrLf & "                var sTodate='")
         writer.Write(DateTime.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture))
         writer.Write("';" & vbCrLf & "                $('#txtfdate').val(sFromdate);" & vbCrLf & "                 $('#txttdate').val(sTodate);" & vbCrLf & "                sUrl = 'OPAjaxRequest.aspx?ReqType=OP_BillingRefundList&MhCode=")
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 42237, 744, True)
+        Me.WriteUTF8ResourceString(writer, 13560, 232, True)
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 42981, 93234, True)
+        Me.WriteUTF8ResourceString(writer, 13792, 146, True)
         writer.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("rpcslno")))
-        Me.WriteUTF8ResourceString(writer, 136215, 1260, True)
+        Me.WriteUTF8ResourceString(writer, 13938, 167, True)
         writer.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("rpcslno")))
-        Me.WriteUTF8ResourceString(writer, 137475, 2646, True)
+        Me.WriteUTF8ResourceString(writer, 14105, 8424, True)
         writer.Write(Session("BLCode"))
         writer.Write("'); //BL_CODE" & vbCrLf & "            refundrecptmast.push($('#ddlRefundType option:selected').val()); //RFC_CACR" & vbCrLf & "            refundrecptmast.push($(""#hdnrpcslno"").val()); //RPC_SLNO" & vbCrLf & "            refundrecptmast.push('")
         writer.Write(Session("OpCounter"))
-        Me.WriteUTF8ResourceString(writer, 140121, 824, True)
+        Me.WriteUTF8ResourceString(writer, 22529, 426, True)
         writer.Write(Session("UserCode"))
-        Me.WriteUTF8ResourceString(writer, 140945, 1840, True)
+        Me.WriteUTF8ResourceString(writer, 22955, 1587, True)
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 142785, 905, True)
+        Me.WriteUTF8ResourceString(writer, 24542, 210, True)
         writer.Write(Session("UserCode"))
-        Me.WriteUTF8ResourceString(writer, 143690, 6556, True)
+        Me.WriteUTF8ResourceString(writer, 24752, 2219, True)
         writer.Write(Session("UserCode"))
-        Me.WriteUTF8ResourceString(writer, 150246, 273, True)
+        Me.WriteUTF8ResourceString(writer, 26971, 214, True)
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 150519, 4096, True)
+        Me.WriteUTF8ResourceString(writer, 27185, 2668, True)
         writer.Write(Session("UserCode"))
-        Me.WriteUTF8ResourceString(writer, 154615, 2449, True)
+        Me.WriteUTF8ResourceString(writer, 29853, 695, True)
         writer.Write(Session("UserCode"))
         writer.Write("'); //US_CODE" & vbCrLf & "            applog.push($(""#hdnreason"").val()); //APC_REASON" & vbCrLf & "            applog.push('")
         writer.Write(Session("UserCode"))
         writer.Write("'); //CREATED_US_CODE" & vbCrLf & "            applog.push('")
         writer.Write(Session("HoCode"))
-        Me.WriteUTF8ResourceString(writer, 157064, 39900, True)
+        Me.WriteUTF8ResourceString(writer, 30548, 2150, True)
         parameterContainer.Controls(0).RenderControl(writer)
         writer.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf & vbCrLf)
     End Sub

@@ -1,6 +1,7 @@
 Namespace ASP
 Partial Public Class op_billrefund_aspx
     Inherits OP_BillRefund
+    Implements System.Web.SessionState.IRequiresSessionState
 
     <DebuggerNonUserCode()> _
     Protected Overrides Sub FrameworkInitialize()

@@ -6,141 +6,6 @@ Namespace ASP
 Partial Public Class op_billrefund_aspx
     Inherits Global.OP_BillRefund
 
-    '''<summary>
-    '''btndelete control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btndelete As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''PrintBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents PrintBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btSave control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btSave As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''btnadvsav control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btnadvsav As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''CloseButton control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents CloseButton As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''btSearch control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btSearch As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''UpdatePanel1 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''txtreason control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtreason As Global.System.Web.UI.WebControls.TextBox
-
-    '''<summary>
-    '''DdlAuthority control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents DdlAuthority As Global.System.Web.UI.WebControls.DropDownList
-
-    '''<summary>
-    '''txtpatpayPOP control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtpatpayPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    '''<summary>
-    '''txtcashPOP control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtcashPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    '''<summary>
-    '''txtcheqPOP control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtcheqPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    '''<summary>
-    '''txtcreditPOP control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtcreditPOP As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    '''<summary>
-    '''txtcashsettle control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtcashsettle As Global.System.Web.UI.HtmlControls.HtmlInputText
-
-    '''<summary>
-    '''ddlBankpymt control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents ddlBankpymt As Global.System.Web.UI.WebControls.DropDownList
-
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtndelete() As Button
         Dim ctrl As New Button()
@@ -255,13 +120,13 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
         Dim hdnTaxTotalCreditCtrl As HtmlInputHidden = __BuildControlhdnTaxTotalCredit()
         parser.AddParsedSubObject(hdnTaxTotalCreditCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1009, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 693, True))
         Dim txtbillserCtrl As HtmlInputText = __BuildControltxtbillser()
         parser.AddParsedSubObject(txtbillserCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         Dim ddlBillSerialCtrl As DropDownList = __BuildControlddlBillSerial()
         parser.AddParsedSubObject(ddlBillSerialCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1009, 300, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(693, 174, True))
         Dim txtPatientIDCtrl As HtmlInputText = __BuildControltxtPatientID()
         parser.AddParsedSubObject(txtPatientIDCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
@@ -285,10 +150,10 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         Dim hdnopcslnoCtrl As HtmlInputHidden = __BuildControlhdnopcslno()
         parser.AddParsedSubObject(hdnopcslnoCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1309, 294, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(867, 219, True))
         Dim ddlBillCtrl As DropDownList = __BuildControlddlBill()
         parser.AddParsedSubObject(ddlBillCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1603, 296, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1086, 167, True))
         Dim txtBillCtrl As TextBox = __BuildControltxtBill()
         parser.AddParsedSubObject(txtBillCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
@@ -345,55 +210,55 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         Dim hdnReqSlnoCtrl As HtmlInputHidden = __BuildControlhdnReqSlno()
         parser.AddParsedSubObject(hdnReqSlnoCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1899, 332, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1253, 223, True))
         Dim txtBillDateCtrl As HtmlInputText = __BuildControltxtBillDate()
         parser.AddParsedSubObject(txtBillDateCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2231, 925, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1476, 178, True))
         Dim txtPatientNameCtrl As HtmlInputText = __BuildControltxtPatientName()
         parser.AddParsedSubObject(txtPatientNameCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    "))
         Dim hdncucodeCtrl As HtmlInputHidden = __BuildControlhdncucode()
         parser.AddParsedSubObject(hdncucodeCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3156, 433, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1654, 218, True))
         Dim txtDoctorCtrl As HtmlInputText = __BuildControltxtDoctor()
         parser.AddParsedSubObject(txtDoctorCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    "))
         Dim hdndocodeCtrl As HtmlInputHidden = __BuildControlhdndocode()
         parser.AddParsedSubObject(hdndocodeCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3589, 434, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1872, 169, True))
         Dim txtRemarksCtrl As HtmlInputText = __BuildControltxtRemarks()
         parser.AddParsedSubObject(txtRemarksCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4023, 835, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2041, 227, True))
         Dim ddlRefundTypeCtrl As DropDownList = __BuildControlddlRefundType()
         parser.AddParsedSubObject(ddlRefundTypeCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4858, 435, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2268, 171, True))
         Dim txtRefundCtrl As HtmlInputText = __BuildControltxtRefund()
         parser.AddParsedSubObject(txtRefundCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5293, 431, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2439, 221, True))
         Dim txtDateCtrl As HtmlInputText = __BuildControltxtDate()
         parser.AddParsedSubObject(txtDateCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5724, 276, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2660, 108, True))
         Dim cbRefundPatientPayCtrl As HtmlInputCheckBox = __BuildControlcbRefundPatientPay()
         parser.AddParsedSubObject(cbRefundPatientPayCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6000, 1055, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2768, 309, True))
         Dim lblNetAmountCtrl As HtmlGenericControl = __BuildControllblNetAmount()
         parser.AddParsedSubObject(lblNetAmountCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7055, 370, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3077, 100, True))
         Dim lblPatientRefundableCtrl As HtmlGenericControl = __BuildControllblPatientRefundable()
         parser.AddParsedSubObject(lblPatientRefundableCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7425, 437, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3177, 94, True))
         Dim lblTotalTaxAmountCtrl As HtmlGenericControl = __BuildControllblTotalTaxAmount()
         parser.AddParsedSubObject(lblTotalTaxAmountCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7862, 339, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3271, 95, True))
         Dim lblCreditAmountCtrl As HtmlGenericControl = __BuildControllblCreditAmount()
         parser.AddParsedSubObject(lblCreditAmountCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8201, 439, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3366, 94, True))
         Dim lblFinalAmountCtrl As HtmlGenericControl = __BuildControllblFinalAmount()
         parser.AddParsedSubObject(lblFinalAmountCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8640, 272, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3460, 21, True))
         Dim lblcancelCtrl As Label = __BuildControllblcancel()
         parser.AddParsedSubObject(lblcancelCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8912, 2405, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3481, 490, True))
         Dim lblGrossAmountCtrl As HtmlGenericControl = __BuildControllblGrossAmount()
         parser.AddParsedSubObject(lblGrossAmountCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td class=""Aligntext "">" & vbCrLf & "                                    "))
@@ -405,7 +270,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td class=""Aligntext TaxClass"">" & vbCrLf & "                                    "))
         Dim lblTaxCtrl As HtmlGenericControl = __BuildControllblTax()
         parser.AddParsedSubObject(lblTaxCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(11317, 336, False))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3971, 545, False))
         Dim lblNotinsuredCtrl As HtmlGenericControl = __BuildControllblNotinsured()
         parser.AddParsedSubObject(lblNotinsuredCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td class=""Aligntext "">" & vbCrLf & "                                    "))
@@ -414,7 +279,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td class=""Aligntext "">" & vbCrLf & "                                    "))
         Dim lblCoPaymentCtrl As HtmlGenericControl = __BuildControllblCoPayment()
         parser.AddParsedSubObject(lblCoPaymentCtrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(11653, 335, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4516, 459, True))
         Dim lblRefundableCtrl As HtmlGenericControl = __BuildControllblRefundable()
         parser.AddParsedSubObject(lblRefundableCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td class=""Aligntext "">" & vbCrLf & "                                    "))
@@ -426,7 +291,7 @@ Partial Public Class op_billrefund_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
         Dim gvBillRefund2Ctrl As GridView = __BuildControlgvBillRefund2()
         parser.AddParsedSubObject(gvBillRefund2Ctrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(11988, 1331, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4975, 223, True))
         Dim SearchBtnCtrl As Button = __BuildControlSearchBtn()
         parser.AddParsedSubObject(SearchBtnCtrl)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
