@@ -42,6 +42,7 @@ http {
         listen 127.0.0.1:$PORT;
         root $PWD/src;
         location /javascript/ { alias /usr/share/javascript/; }
+        location = /favicon.ico { return 204; }
         location ~* ^/(App_Data|bin|obj)/ { return 404; }
         location / {
             include /etc/nginx/fastcgi_params;
