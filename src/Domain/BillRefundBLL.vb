@@ -73,8 +73,9 @@ Namespace Cylaza.Mediware.CAS.Domain
                 If mode = "D" Then
                     If DataAccess.Execute(tx, "UPDATE refund_mast SET rfc_cancel = @p0, rfc_canremarks = @p1, bmc_canuscode = @p2, rfd_candate = now() WHERE rfc_slno = @p3 AND rfc_cancel <> 'C'",
                                           master.RFC_CANCEL, master.RFC_CANREMARKS.Replace("''", "'"), master.BMC_CANUSCODE, master.RFC_SLNO) = 0 Then Return ""
+                    ' A row of the page stands for the rows of its refund: the page's grid holds no rpc_cnt.
                     For Each row As BillRefundDto In details
-                        DataAccess.Execute(tx, "UPDATE refund_detl SET rfc_cancel = @p0 WHERE rfc_slno = @p1 AND rpc_cnt = @p2", row.RFC_CANCEL, row.RFC_SLNO, row.RPC_CNT)
+                        DataAccess.Execute(tx, "UPDATE refund_detl SET rfc_cancel = @p0 WHERE rfc_slno = @p1", row.RFC_CANCEL, row.RFC_SLNO)
                     Next
                     DataAccess.Insert(tx, "app_log", "apc_module,apc_docno,apc_type,apc_before,apc_after,apc_action,pt_no,us_code,apc_reason,created_us_code,apc_mhcode,apc_machine,apc_osuser,apc_modulefrom",
                         applog.APC_MODULE, applog.APC_DOCNO, applog.APC_TYPE, applog.APC_BEFORE, applog.APC_AFTER, applog.APC_ACTION, applog.PT_NO, applog.US_CODE, applog.APC_REASON, applog.CREATED_US_CODE, applog.apc_mhcode, applog.APC_MACHINE, applog.APC_OSUSER, applog.APC_MODULEFROM)
