@@ -408,6 +408,9 @@ Public Class OP_BillRefund
         Dim grossamt As Decimal = 0.0
         Dim batchname As String = "0"
         Dim copaybasedon As String
+        ' The request serials belong to this bill alone (the Shared fields outlive the request).
+        CheckedForRequest = False
+        _RequestSlnos = ""
 
         Try
             dtbills = refundBLL.GetItemDetails(hdnrpcslno.Value, hdnopcslno.Value, txtBill.Text.Trim, _
