@@ -45,7 +45,7 @@ Public Class SaveTests
         Dim answer = Save(s, Master("T1", "T9001", "50.00", "TCLK", "Y"), Row("T1", "T9001", 1, "CONS", "50.00", "TCLK"))
         Assert.Contains("No cash shift is open for user TCLK", answer("ShiftMsg"))
         Assert.False(answer.ContainsKey("rfcslno"))
-        Assert.Equal(0L, Site.Exec("SELECT count(*) FROM refund_mast WHERE rpc_slno = 'T9001'"))
+        Assert.Equal(0L, Site.Exec("SELECT count(*) FROM refund_mast WHERE us_code = 'TCLK'"))
     End Sub
 
     <Fact>
