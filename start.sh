@@ -9,6 +9,7 @@ RUN="$PWD/.run"
 mkdir -p "$RUN"
 
 # Database
+[ -d /etc/postgresql/15/main ] || pg_createcluster 15 main
 pg_ctlcluster 15 main status >/dev/null 2>&1 || pg_ctlcluster 15 main start
 for i in $(seq 30); do pg_isready -q -h 127.0.0.1 && break; sleep 1; done
 psql_su() { su postgres -c "psql -v ON_ERROR_STOP=1 -qtA $*"; }
