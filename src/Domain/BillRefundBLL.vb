@@ -33,7 +33,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The refund date (the OP working date) as dd/MM/yyyy.</summary>
         Public Function GetDate() As String
-            Return CDate(DataAccess.Scalar("SELECT opd_wdate FROM hospital WHERE mh_code = @p0", HoCode())).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+            Return New OPRefundBLL().GetRefDate().ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
         End Function
 
         Public Function CheckRefund(ByVal rpcSlno As String, ByVal hoCode As String) As String
@@ -50,15 +50,15 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "WHERE d.rpc_slno = @p0 AND m.rfc_cancel <> 'C' AND d.rfc_cancel <> 'C' GROUP BY d.rpc_cnt), " &
                 "i AS (SELECT t.*, t.rpn_groamt - coalesce(x.groamt, 0) AS left_amt, (t.rpn_groamt - coalesce(x.groamt, 0)) / nullif(t.rpn_groamt, 0) AS f, coalesce(x.deduct, 0) AS refunddeduct, coalesce(x.copay, 0) AS refundcopay " &
                 "FROM bill_detl t LEFT JOIN done x ON x.rpc_cnt = t.rpc_cnt WHERE t.rpc_slno = @p0), " &
-                "r AS (SELECT i.*, round(i.rpn_disamt * i.f, 2) AS disamt, round(i.rpn_deduct * i.f, 2) AS deduct_left, round(i.rpn_copayment * i.f, 2) AS copay_left FROM i) " &
-                "SELECT r.rpc_cnt, r.rpc_code, p.pdc_desc, dr.doc_name, r.pd_code, r.do_code, r.left_amt AS rpn_groamt, r.rpn_disper, r.disamt, r.left_amt - r.disamt AS net, r.rpn_netamt, " &
+                "r AS (SELECT i.*, round(i.rpn_disamt * i.f, 2) AS disamt, round(i.rpn_deduct * i.f, 2) AS deduct_left, round(i.rpn_copayment * i.f, 2) AS copay_left FROM i), " &
+                "n AS (SELECT r.*, r.left_amt - r.disamt AS net_left, CASE WHEN r.rpc_scheme = 'Y' THEN r.deduct_left + r.copay_left ELSE r.left_amt - r.disamt END AS patient_part FROM r), " &
+                "a AS (SELECT n.*, round(n.net_left * n.taxperc / 100, 2) AS tax_left, round(n.patient_part * n.taxperc / 100, 2) AS tax_patient FROM n) " &
+                "SELECT r.rpc_cnt, r.rpc_code, p.pdc_desc, dr.doc_name, r.pd_code, r.do_code, r.left_amt AS rpn_groamt, r.rpn_disper, r.disamt, r.net_left AS net, r.rpn_netamt, " &
                 "r.opn_deductper, r.deduct_left AS rpn_deduct, r.rpn_copaymentper, r.copay_left AS rpn_copayment, r.refunddeduct, r.refundcopay, r.rpc_scheme, r.sc_code, r.basedon, r.excludelimit, " &
                 "CASE WHEN r.rpc_scheme = 'Y' THEN 'data:image/svg+xml,%3Csvg xmlns=%22http://www.w3.org/2000/svg%22 width=%2212%22 height=%2212%22%3E%3Ccircle cx=%226%22 cy=%226%22 r=%225%22 fill=%22green%22/%3E%3C/svg%3E' ELSE '' END AS img, " &
-                "r.taxdesc, r.taxcode, r.taxperc, round((r.left_amt - r.disamt) * r.taxperc / 100, 2) AS tottaxamount, " &
-                "round(CASE WHEN r.rpc_scheme = 'Y' THEN r.deduct_left + r.copay_left ELSE r.left_amt - r.disamt END * r.taxperc / 100, 2) AS tottaxamountcash, " &
-                "round((r.left_amt - r.disamt) * r.taxperc / 100, 2) - round(CASE WHEN r.rpc_scheme = 'Y' THEN r.deduct_left + r.copay_left ELSE r.left_amt - r.disamt END * r.taxperc / 100, 2) AS tottaxamountcredit, " &
+                "r.taxdesc, r.taxcode, r.taxperc, r.tax_left AS tottaxamount, r.tax_patient AS tottaxamountcash, r.tax_left - r.tax_patient AS tottaxamountcredit, " &
                 "0.00 AS refundtaxamt, 0.00 AS refundtaxamtch, 0.00 AS refundtaxamtcr, r.taxsplitperc, b.rpc_cancel AS cancel, v.ins_slno, b.rpc_taxonnet, b.rpn_ptpayable, b.rpn_pending AS pendingamount " &
-                "FROM r JOIN bill_mast b ON b.rpc_slno = r.rpc_slno JOIN op_visit v ON v.opc_slno = b.opc_slno LEFT JOIN procedure_item p ON p.pd_code = r.pd_code LEFT JOIN doctor dr ON dr.do_code = r.do_code " &
+                "FROM a r JOIN bill_mast b ON b.rpc_slno = r.rpc_slno JOIN op_visit v ON v.opc_slno = b.opc_slno LEFT JOIN procedure_item p ON p.pd_code = r.pd_code LEFT JOIN doctor dr ON dr.do_code = r.do_code " &
                 "WHERE r.left_amt > 0 AND (@p1 <> 'Y' OR r.rpc_scheme <> 'Y' OR r.deduct_left + r.copay_left > 0) ORDER BY r.rpc_cnt", rpcSlno, ptPayOnly)
         End Function
 
