@@ -1058,6 +1058,13 @@ Public Class OP_BillRefund
         Dim mlogin As Boolean = False
         Dim _arrRefundrectrans As New ArrayList
         Try
+            ' Only a signed-in user with the cancel right (as EditDelRights gives it) cancels, in that user's name.
+            Dim userSession As SessionState.HttpSessionState = HttpContext.Current.Session
+            If userSession("UserCode") Is Nothing OrElse Not (New UserProfileDAL().GetUserRightsByUniqueid(userSession("UserCode"), "OP", "OPBILLREFUND", userSession("HoCode")).Delete OrElse _
+                New MenuBLL().GetUserMenuData(userSession("HoCode"), userSession("UserCode"), userSession("UserName"), "OP", "S", "").Select("CMENU_UNIQUEID = 'ALLOW_BILLREFUND_CANCEL'").Length > 0) Then
+                dataMap.Add("success", "False")
+                Return dataMap
+            End If
             spltrectran = paramData("refreceiptdetl").ToString().Split(":")
             Dim RfcNo As String
             For Each RfcNo In spltrectran
@@ -1075,7 +1082,7 @@ Public Class OP_BillRefund
 
             billrfdto.RFC_CANCEL = spltrefmast(0)
             billrfdto.RFC_CANREMARKS = spltrefmast(1).Replace("'", "''")
-            billrfdto.BMC_CANUSCODE = spltrefmast(2)
+            billrfdto.BMC_CANUSCODE = userSession("UserCode")
             billrfdto.RFC_SLNO = spltrefmast(3)
             billrfdto.PT_NO = spltrefapp(6)
 
@@ -1109,9 +1116,9 @@ Public Class OP_BillRefund
             applog.APC_AFTER = spltrefapp(4)
             applog.APC_ACTION = spltrefapp(5)
             applog.PT_NO = spltrefapp(6)
-            applog.US_CODE = spltrefapp(7)
+            applog.US_CODE = userSession("UserCode")
             applog.APC_REASON = spltrefapp(8)
-            applog.CREATED_US_CODE = spltrefapp(9)
+            applog.CREATED_US_CODE = userSession("UserCode")
             applog.apc_mhcode = spltrefapp(10)
             applog.APC_MACHINE = _genFun.GetClientIPAddress()
             applog.APC_OSUSER = Environment.UserName

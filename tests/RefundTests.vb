@@ -41,13 +41,18 @@ Public Class RefundTests
         Assert.Equal("True", s.Method("CheckRefundDelete", New Dictionary(Of String, String) From {{"RfcSlno", "T12026900003"}})("success"))
         Assert.Equal("False", s.Method("CheckRefundDelete", New Dictionary(Of String, String) From {{"RfcSlno", "T12026900002"}})("success"))
 
-        Dim d = s.Method("DeleteRecieptRefund", New Dictionary(Of String, String) From {
-            {"refrecieptmast", "C,wrong patient,TADM,T12026900003"}, {"refreceiptdetl", "C,1,T12026900003"},
-            {"applog", "OP,T12026900003,BILLREFUND,100.00,0,CANCEL,TP2,TADM,wrong patient,TADM,T1"}})
+        ' Cancelled only by a signed-in user with the cancel right, in that user's name whatever user the request names.
+        Dim cancel As New Dictionary(Of String, String) From {
+            {"refrecieptmast", "C,wrong patient,,T12026900003"}, {"refreceiptdetl", "C,1,T12026900003"},
+            {"applog", "OP,T12026900003,BILLREFUND,100.00,0,CANCEL,TP2,,wrong patient,,T1"}}
+        Assert.Equal("False", New Site().Method("DeleteRecieptRefund", cancel)("success"))
+        Assert.Equal("False", Site.SignedIn("TCLK", "T1", "TCA").Method("DeleteRecieptRefund", cancel)("success"))
+        Assert.Equal("N", Site.Exec("SELECT rfc_cancel FROM refund_mast WHERE rfc_slno = 'T12026900003'"))
+        Dim d = s.Method("DeleteRecieptRefund", cancel)
         Assert.Equal("True", d("success"))
         Assert.Equal("C|wrong patient|TADM", Site.Exec("SELECT concat_ws('|', rfc_cancel, rfc_canremarks, bmc_canuscode) FROM refund_mast WHERE rfc_slno = 'T12026900003'"))
         Assert.Equal("C", Site.Exec("SELECT rfc_cancel FROM refund_detl WHERE rfc_slno = 'T12026900003'"))
-        Assert.Equal("CANCEL|TP2|wrong patient|T1", Site.Exec("SELECT concat_ws('|', apc_action, pt_no, apc_reason, apc_mhcode) FROM app_log WHERE apc_docno = 'T12026900003'"))
+        Assert.Equal("CANCEL|TP2|TADM|wrong patient|TADM|T1", Site.Exec("SELECT concat_ws('|', apc_action, pt_no, us_code, apc_reason, created_us_code, apc_mhcode) FROM app_log WHERE apc_docno = 'T12026900003'"))
         Assert.Equal("False", s.Method("CheckRefundDelete", New Dictionary(Of String, String) From {{"RfcSlno", "T12026900003"}})("success"))
     End Sub
 End Class
