@@ -26,8 +26,8 @@ Public Class OP_BillRefund
     Dim decimalCount As Decimal
     Dim _registrationBLL As New RegistrationBLL
     Dim _BillRefundBLL As New BillRefundBLL
-    Public Shared CheckedForRequest As Boolean
-    Public Shared _RequestSlnos As String
+    Public CheckedForRequest As Boolean
+    Public _RequestSlnos As String
 #Region "Page Load"
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -408,9 +408,6 @@ Public Class OP_BillRefund
         Dim grossamt As Decimal = 0.0
         Dim batchname As String = "0"
         Dim copaybasedon As String
-        ' The request serials belong to this bill alone (the Shared fields outlive the request).
-        CheckedForRequest = False
-        _RequestSlnos = ""
 
         Try
             dtbills = refundBLL.GetItemDetails(hdnrpcslno.Value, hdnopcslno.Value, txtBill.Text.Trim, _
