@@ -954,12 +954,12 @@ Public Class OP_BillRefund
 
 
             Dim dateString As DateTime
-            _genFun.ConvertToDate(txtDate.Value, dateString, "dd/MM/yyyy hh:mm:ss tt")
+            _genFun.ConvertToDate(txtDate.Value, dateString, "dd/MM/yyyy")
 
 
             Dim dayclosed As Integer = New OPBillBLL().GetOPDayClose(hdnrfcslno.Value, Session("OpCounter").ToString(), ccode, dateString)
-            hdndayclose.Value = 0
-            If billBLL.GetAmountBillRefund(hdnrpcslno.Value) >= CDec(dt.Rows(0).Item("TOTALBILLED").ToString()) Then
+            hdndayclose.Value = dayclosed
+            If billBLL.GetAmountBillRefund(dt.Rows(0).Item("RPC_SLNO").ToString()) >= CDec(dt.Rows(0).Item("TOTALBILLED").ToString()) Then
                 hidBalanceAvailable.Value = "N"
             Else
                 hidBalanceAvailable.Value = "Y"

@@ -28,6 +28,7 @@ Public Class RefundTests
         Assert.Contains("id=""btndelete""", s.Html)
         Assert.Contains("id=""PrintBtn""", s.Html)
         Assert.Null(s.Text("lblcancel"))
+        Assert.Equal("1", s.Value("hdndayclose"))
 
         Dim clerk As Site = Site.SignedIn("TCLK", "T1", "TCA", "?type=print&rfcslno=T12026900002")
         Assert.Equal("Cancelled", clerk.Text("lblcancel"))

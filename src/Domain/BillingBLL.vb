@@ -29,7 +29,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>A saved refund with its bill, patient, doctor and totals.</summary>
         Public Function Get_Searchpatref(ByVal rfcSlno As String) As DataTable
-            Return DataAccess.Query("SELECT coalesce(i.op_coperbasedon, '') AS rpc_coperbasedon, b.rpd_date, r.rfd_date, r.pt_no, b.rpc_cacr, r.rfc_cacr, s.blc_desc AS bildesc, r.bl_code, b.rp_no, r.us_code, r.rf_no, r.rfc_remarks, sa.sac_alias, p.ptc_name, dr.doc_name AS doname, " &
+            Return DataAccess.Query("SELECT coalesce(i.op_coperbasedon, '') AS rpc_coperbasedon, r.rpc_slno, b.rpd_date, r.rfd_date, r.pt_no, b.rpc_cacr, r.rfc_cacr, s.blc_desc AS bildesc, r.bl_code, b.rp_no, r.us_code, r.rf_no, r.rfc_remarks, sa.sac_alias, p.ptc_name, dr.doc_name AS doname, " &
                 "coalesce(r.rpn_rtptpayable, 0) AS rpn_rtptpayable, coalesce(r.rfn_netamt, 0) AS rfn_netamt, coalesce(r.rpn_rtcredit, 0) AS rpn_rtcredit, coalesce(r.rfn_groamt, 0) AS rfn_groamt, coalesce(r.rfn_disamt, 0) AS rfn_disamt, " &
                 "(SELECT coalesce(sum(d.rpn_netamt), 0) FROM refund_detl d WHERE d.rfc_slno = r.rfc_slno AND d.rpc_scheme <> 'Y') AS rpn_noninsred, coalesce(r.rpn_rttotdeduct, 0) AS rpn_rttotdeduct, coalesce(r.rpn_rttotcopayment, 0) AS rpn_rttotcopayment, " &
                 "coalesce(r.rfn_tottaxch, 0) AS rfn_tottaxch, r.rfc_cancel, r.rfc_retcncode, r.rfc_retuscode, coalesce(r.rfn_tottax, 0) AS rfn_tottax, coalesce(r.rfn_tottaxcr, 0) AS rfn_tottaxcr, r.rfc_taxonnet, (SELECT coalesce(sum(rpn_groamt), 0) FROM bill_detl WHERE rpc_slno = b.rpc_slno) AS totalbilled " &
