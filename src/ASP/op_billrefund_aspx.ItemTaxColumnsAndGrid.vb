@@ -19,15 +19,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control56() As TemplateField
-            Dim result As TemplateField
             Dim field As TemplateField = New TemplateField()
-            field.ItemTemplate = CType(New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control57), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control57)), ITemplate)
+            field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control57), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control57))
             field.HeaderText = "Insured"
             field.ItemStyle.HorizontalAlign = HorizontalAlign.Center
             __BuildControl__control63(field.ItemStyle)
             __BuildControl__control64(field.HeaderStyle)
-            result = field
-            Return result
+            Return field
         End Function
 
         <DebuggerNonUserCode()>
@@ -44,7 +42,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control65() As BoundField
-            Dim result As BoundField
             Dim field As BoundField = New BoundField()
             field.DataField = "TaxDesc"
             field.HeaderText = "Tax Head"
@@ -53,20 +50,17 @@ Namespace ASP
             field.HeaderStyle.CssClass = "TaxClass"
             __BuildControl__control66(field.ItemStyle)
             __BuildControl__control67(field.HeaderStyle)
-            result = field
-            Return result
+            Return field
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control70() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxDesc"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control70
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control70(ByVal sender As Object, ByVal e As EventArgs)
@@ -80,15 +74,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control71() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxCode"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnItemTaxCode")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control71
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control71(ByVal sender As Object, ByVal e As EventArgs)
@@ -102,15 +94,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control72() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxPerc"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnItemTaxPerc")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control72
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control72(ByVal sender As Object, ByVal e As EventArgs)
@@ -124,14 +114,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control73() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxAmount"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control73
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control73(ByVal sender As Object, ByVal e As EventArgs)
@@ -145,14 +133,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control74() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxCash"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control74
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control74(ByVal sender As Object, ByVal e As EventArgs)
@@ -166,14 +152,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control75() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnItemTaxCredit"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control75
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control75(ByVal sender As Object, ByVal e As EventArgs)
@@ -187,15 +171,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control76() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnTotTaxAmt"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnTotTaxAmt")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control76
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control76(ByVal sender As Object, ByVal e As EventArgs)
@@ -209,15 +191,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control77() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnTotTaxCh"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnTotTaxCh")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control77
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control77(ByVal sender As Object, ByVal e As EventArgs)
@@ -231,15 +211,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control78() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnTotTaxCr"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnTotTaxCr")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control78
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control78(ByVal sender As Object, ByVal e As EventArgs)
@@ -253,15 +231,13 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control79() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdnTaxSplitPerc"
             CType(hidden, IAttributeAccessor).SetAttribute("class", "hdnTaxSplitPerc")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control79
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control79(ByVal sender As Object, ByVal e As EventArgs)
@@ -275,58 +251,53 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control69(ByVal __ctrl As Control)
-            Dim taxDescHidden, taxSplitPercHidden, taxCodeHidden, taxPercHidden, taxAmountHidden, taxCashHidden, taxCreditHidden, totTaxAmtHidden, totTaxChHidden, totTaxCrHidden As HtmlInputHidden
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxDescHidden = __BuildControl__control70()
+            Dim taxDescHidden As HtmlInputHidden = __BuildControl__control70()
             parser.AddParsedSubObject(taxDescHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxCodeHidden = __BuildControl__control71()
+            Dim taxCodeHidden As HtmlInputHidden = __BuildControl__control71()
             parser.AddParsedSubObject(taxCodeHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxPercHidden = __BuildControl__control72()
+            Dim taxPercHidden As HtmlInputHidden = __BuildControl__control72()
             parser.AddParsedSubObject(taxPercHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxAmountHidden = __BuildControl__control73()
+            Dim taxAmountHidden As HtmlInputHidden = __BuildControl__control73()
             parser.AddParsedSubObject(taxAmountHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxCashHidden = __BuildControl__control74()
+            Dim taxCashHidden As HtmlInputHidden = __BuildControl__control74()
             parser.AddParsedSubObject(taxCashHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxCreditHidden = __BuildControl__control75()
+            Dim taxCreditHidden As HtmlInputHidden = __BuildControl__control75()
             parser.AddParsedSubObject(taxCreditHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            totTaxAmtHidden = __BuildControl__control76()
+            Dim totTaxAmtHidden As HtmlInputHidden = __BuildControl__control76()
             parser.AddParsedSubObject(totTaxAmtHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            totTaxChHidden = __BuildControl__control77()
+            Dim totTaxChHidden As HtmlInputHidden = __BuildControl__control77()
             parser.AddParsedSubObject(totTaxChHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            totTaxCrHidden = __BuildControl__control78()
+            Dim totTaxCrHidden As HtmlInputHidden = __BuildControl__control78()
             parser.AddParsedSubObject(totTaxCrHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            taxSplitPercHidden = __BuildControl__control79()
+            Dim taxSplitPercHidden As HtmlInputHidden = __BuildControl__control79()
             parser.AddParsedSubObject(taxSplitPercHidden)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         End Sub
 
         <DebuggerNonUserCode()>
         Public Function __ExtractValues__control69(ByVal __container As Control) As IOrderedDictionary
-            Dim result As IOrderedDictionary
-            Dim values As OrderedDictionary
-            Dim taxAmountHidden, taxCashHidden, taxCodeHidden, taxCreditHidden As HtmlInputHidden
             Dim taxDescHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxDesc"), HtmlInputHidden)
-            taxCodeHidden = CType(__container.FindControl("hdnItemTaxCode"), HtmlInputHidden)
+            Dim taxCodeHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxCode"), HtmlInputHidden)
             Dim taxPercHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxPerc"), HtmlInputHidden)
-            taxAmountHidden = CType(__container.FindControl("hdnItemTaxAmount"), HtmlInputHidden)
-            taxCashHidden = CType(__container.FindControl("hdnItemTaxCash"), HtmlInputHidden)
-            taxCreditHidden = CType(__container.FindControl("hdnItemTaxCredit"), HtmlInputHidden)
-            Dim taxSplitPercHidden As HtmlInputHidden
+            Dim taxAmountHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxAmount"), HtmlInputHidden)
+            Dim taxCashHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxCash"), HtmlInputHidden)
+            Dim taxCreditHidden As HtmlInputHidden = CType(__container.FindControl("hdnItemTaxCredit"), HtmlInputHidden)
             Dim totTaxAmtHidden As HtmlInputHidden = CType(__container.FindControl("hdnTotTaxAmt"), HtmlInputHidden)
             Dim totTaxChHidden As HtmlInputHidden = CType(__container.FindControl("hdnTotTaxCh"), HtmlInputHidden)
             Dim totTaxCrHidden As HtmlInputHidden = CType(__container.FindControl("hdnTotTaxCr"), HtmlInputHidden)
-            taxSplitPercHidden = CType(__container.FindControl("hdnTaxSplitPerc"), HtmlInputHidden)
-            values = New OrderedDictionary()
+            Dim taxSplitPercHidden As HtmlInputHidden = CType(__container.FindControl("hdnTaxSplitPerc"), HtmlInputHidden)
+            Dim values As New OrderedDictionary()
             If taxDescHidden IsNot Nothing Then
                 values("TaxDesc") = taxDescHidden.Value
             End If
@@ -357,19 +328,16 @@ Namespace ASP
             If taxSplitPercHidden IsNot Nothing Then
                 values("TaxSplitPerc") = taxSplitPercHidden.Value
             End If
-            result = values
-            Return result
+            Return values
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control68() As TemplateField
-            Dim result As TemplateField
             Dim field As TemplateField = New TemplateField()
-            field.ItemTemplate = CType(New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control69), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control69)), ITemplate)
+            field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control69), New ExtractTemplateValuesMethod(AddressOf __ExtractValues__control69))
             field.HeaderText = ""
             field.ItemStyle.HorizontalAlign = HorizontalAlign.Center
-            result = field
-            Return result
+            Return field
         End Function
 
         <DebuggerNonUserCode()>
@@ -386,7 +354,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control80() As BoundField
-            Dim result As BoundField
             Dim field As BoundField = New BoundField()
             field.DataField = "TaxPerc"
             field.HeaderText = "Tax %"
@@ -395,8 +362,7 @@ Namespace ASP
             field.HeaderStyle.CssClass = "TaxClass"
             __BuildControl__control81(field.ItemStyle)
             __BuildControl__control82(field.HeaderStyle)
-            result = field
-            Return result
+            Return field
         End Function
 
         <DebuggerNonUserCode()>
@@ -413,7 +379,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control83() As BoundField
-            Dim result As BoundField
             Dim field As BoundField = New BoundField()
             field.DataField = "RefundTaxAmt"
             field.HeaderText = "Tax Amount"
@@ -422,56 +387,49 @@ Namespace ASP
             field.HeaderStyle.CssClass = "TaxClass"
             __BuildControl__control84(field.ItemStyle)
             __BuildControl__control85(field.HeaderStyle)
-            result = field
-            Return result
+            Return field
         End Function
 
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control4(ByVal __ctrl As DataControlFieldCollection)
-            Dim column1 As TemplateField = __BuildControl__control5()
-            __ctrl.Add(column1)
-            Dim column10, column11, column12 As BoundField
-            Dim insuredColumn As TemplateField
-            Dim taxHeadColumn As BoundField
-            Dim taxHiddenColumn As TemplateField
-            Dim taxPercColumn, taxAmountColumn As BoundField
-            Dim column2 As BoundField = __BuildControl__control12()
-            __ctrl.Add(column2)
-            Dim column3 As BoundField = __BuildControl__control15()
-            __ctrl.Add(column3)
-            Dim column4 As TemplateField = __BuildControl__control18()
-            __ctrl.Add(column4)
-            Dim column5 As TemplateField = __BuildControl__control23()
-            __ctrl.Add(column5)
-            Dim column6 As BoundField = __BuildControl__control35()
-            __ctrl.Add(column6)
-            Dim column7 As BoundField = __BuildControl__control38()
-            __ctrl.Add(column7)
-            Dim column8 As BoundField = __BuildControl__control41()
-            __ctrl.Add(column8)
-            Dim column9 As BoundField = __BuildControl__control44()
-            __ctrl.Add(column9)
-            column10 = __BuildControl__control47()
-            __ctrl.Add(column10)
-            column11 = __BuildControl__control50()
-            __ctrl.Add(column11)
-            column12 = __BuildControl__control53()
-            __ctrl.Add(column12)
-            insuredColumn = __BuildControl__control56()
+            Dim serialColumn As TemplateField = __BuildControl__control5()
+            __ctrl.Add(serialColumn)
+            Dim descriptionColumn As BoundField = __BuildControl__control12()
+            __ctrl.Add(descriptionColumn)
+            Dim doctorColumn As BoundField = __BuildControl__control15()
+            __ctrl.Add(doctorColumn)
+            Dim totalAmountColumn As TemplateField = __BuildControl__control18()
+            __ctrl.Add(totalAmountColumn)
+            Dim refundAmountColumn As TemplateField = __BuildControl__control23()
+            __ctrl.Add(refundAmountColumn)
+            Dim discountPercentColumn As BoundField = __BuildControl__control35()
+            __ctrl.Add(discountPercentColumn)
+            Dim discountColumn As BoundField = __BuildControl__control38()
+            __ctrl.Add(discountColumn)
+            Dim netAmountColumn As BoundField = __BuildControl__control41()
+            __ctrl.Add(netAmountColumn)
+            Dim deductPercentColumn As BoundField = __BuildControl__control44()
+            __ctrl.Add(deductPercentColumn)
+            Dim deductColumn As BoundField = __BuildControl__control47()
+            __ctrl.Add(deductColumn)
+            Dim coPayPercentColumn As BoundField = __BuildControl__control50()
+            __ctrl.Add(coPayPercentColumn)
+            Dim coPaymentColumn As BoundField = __BuildControl__control53()
+            __ctrl.Add(coPaymentColumn)
+            Dim insuredColumn As TemplateField = __BuildControl__control56()
             __ctrl.Add(insuredColumn)
-            taxHeadColumn = __BuildControl__control65()
+            Dim taxHeadColumn As BoundField = __BuildControl__control65()
             __ctrl.Add(taxHeadColumn)
-            taxHiddenColumn = __BuildControl__control68()
+            Dim taxHiddenColumn As TemplateField = __BuildControl__control68()
             __ctrl.Add(taxHiddenColumn)
-            taxPercColumn = __BuildControl__control80()
+            Dim taxPercColumn As BoundField = __BuildControl__control80()
             __ctrl.Add(taxPercColumn)
-            taxAmountColumn = __BuildControl__control83()
+            Dim taxAmountColumn As BoundField = __BuildControl__control83()
             __ctrl.Add(taxAmountColumn)
         End Sub
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlgvBillRefund() As GridView
-            Dim result As GridView
             Dim grid As GridView = New GridView()
             gvBillRefund = grid
             grid.TemplateControl = Me
@@ -480,28 +438,23 @@ Namespace ASP
             grid.CssClass = "CommonTable dataTable"
             grid.AllowSorting = True
             grid.AutoGenerateColumns = False
-            Dim sizedGrid As GridView = grid
-            Dim width As Unit = New Unit(100.0R, UnitType.Percentage)
-            sizedGrid.Width = width
+            grid.Width = New Unit(100.0R, UnitType.Percentage)
             grid.CellPadding = 0
             grid.CellSpacing = 0
             grid.GridLines = GridLines.None
             __BuildControl__control4(grid.Columns)
             AddHandler grid.PreRender, AddressOf gvBillRefund_PreRender
-            result = grid
-            Return result
+            Return grid
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control89() As DataBoundLiteralControl
-            Dim result As DataBoundLiteralControl
             Dim literal As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        " & vbCrLf & "                                        ")
             AddHandler literal.DataBinding, AddressOf __DataBind__control89
-            result = literal
-            Return result
+            Return literal
         End Function
 
         Public Sub __DataBind__control89(ByVal sender As Object, ByVal e As EventArgs)
@@ -513,14 +466,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control90() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             hidden.ID = "hdnrpccnt"
             CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control90
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control90(ByVal sender As Object, ByVal e As EventArgs)
