@@ -319,7 +319,7 @@ Public Class OP_BillRefund
             If fmonth = 1 Then
                 finYear = _Refdate.Year
             Else
-                If Convert.ToInt32(_Refdate.Month) >= fmonth Then
+                If _Refdate.Month >= fmonth Then
                     finYear = _Refdate.ToString("yy") + (Convert.ToInt64(_Refdate.ToString("yy")) + 1).ToString()
                 Else
                     finYear = (Convert.ToInt64(_Refdate.ToString("yy")) - 1).ToString + _Refdate.ToString("yy")
@@ -342,7 +342,6 @@ Public Class OP_BillRefund
         Dim refundBLL As New BillRefundBLL
         Dim dt As New DataTable
         Dim bildate As Date
-        Dim sb As New StringBuilder
         Dim _genFun As New GenFunction
         _genFun.ConvertToDate(paramData("rpddate"), bildate, "dd/MM/yyyy")
         Try
@@ -404,9 +403,7 @@ Public Class OP_BillRefund
         Dim _genFun As New GenFunction
         Dim billBLL As New BillingBLL
 
-        Dim dt As New DataTable
         Dim grossamt As Decimal = 0.0
-        Dim batchname As String = "0"
         Dim copaybasedon As String
 
         Try
@@ -524,9 +521,9 @@ Public Class OP_BillRefund
                     Dim precnt As Decimal = 0.0
                     If hdnRefundRequest.Value = "Y" Then ' Refund values are taken from request and the same is refunded.
                         Dim dtReturEntry As New DataTable
-                        Dim HiddenddPdC As HtmlInputHidden = DirectCast(gvBillRefund.Rows(i).FindControl("hdnpdcode"), HtmlInputHidden)
-                        Dim HiddenddRPCnt As HtmlInputHidden = DirectCast(gvBillRefund.Rows(i).FindControl("hdnrpccnt"), HtmlInputHidden)
-                        dtReturEntry = billBLL.GetTotalQuantityRequested(hdnrpcslno.Value, HiddenddPdC.Value, HiddenddRPCnt.Value, Session("HoCode").ToString(), "OPR")
+                        Dim pdCodeField As HtmlInputHidden = DirectCast(gvBillRefund.Rows(i).FindControl("hdnpdcode"), HtmlInputHidden)
+                        Dim rpcCountField As HtmlInputHidden = DirectCast(gvBillRefund.Rows(i).FindControl("hdnrpccnt"), HtmlInputHidden)
+                        dtReturEntry = billBLL.GetTotalQuantityRequested(hdnrpcslno.Value, pdCodeField.Value, rpcCountField.Value, Session("HoCode").ToString(), "OPR")
                         If dtReturEntry IsNot Nothing AndAlso Not dtReturEntry.Rows.Count = 0 Then
                             If Not CheckedForRequest Then
                                 Dim dtReqSlno As New DataTable
@@ -611,10 +608,9 @@ Public Class OP_BillRefund
         Dim RfcSLno As String
         Dim lstBillRfndDto As New List(Of BillRefundDto)
         Dim rfddate As String
-        Dim dateString As DateTime
-        Dim mlogin As Boolean = False
+        Dim refundDate As DateTime
         Dim alogDto As New Cylaza.Mediware.CAS.Core.ApplogDto
-        Dim Loginstatus As String
+        Dim balanceAvailable As String
 
         Dim basedrequest As Boolean = False
         Dim requestslno As String = ""
@@ -622,10 +618,10 @@ Public Class OP_BillRefund
 
         Try
             spltrectran = paramData("refreceiptdetl").ToString().Split(":")
-            Dim RfcNo As String
-            For Each RfcNo In spltrectran
-                If RfcNo <> "" Then
-                    _ArrReceiptRefundDtls.Add(RfcNo)
+            Dim detailRow As String
+            For Each detailRow In spltrectran
+                If detailRow <> "" Then
+                    _ArrReceiptRefundDtls.Add(detailRow)
                 End If
             Next
 
@@ -665,9 +661,9 @@ Public Class OP_BillRefund
             billrfdto.US_CODE = spltrecmast(10)
             billrfdto.RF_NO = refundBLL.GetReceiptRefundNo(spltrecmast(0), spltrecmast(1), HttpContext.Current.Session("HoCode").ToString)
 
-            rfddate = spltrecmast(12).ToString() & " " & TimeOfDay.ToString("hh:mm:ss tt")
-            _genFun.ConvertToDate(rfddate, dateString, "dd/MM/yyyy hh:mm:ss tt")
-            billrfdto.RFD_DATE = dateString
+            rfddate = spltrecmast(12) & " " & TimeOfDay.ToString("hh:mm:ss tt")
+            _genFun.ConvertToDate(rfddate, refundDate, "dd/MM/yyyy hh:mm:ss tt")
+            billrfdto.RFD_DATE = refundDate
             billrfdto.RFC_COLLPRINT = spltrecmast(13)
             billrfdto.RPN_RTTOTDEDUCT = spltrecmast(14)
             billrfdto.RPN_RTTOTCOPAYMENT = spltrecmast(15)
@@ -700,10 +696,10 @@ Public Class OP_BillRefund
             billrfdto.RFC_MODULE = "WEBMODULE"
             billrfdto.RFC_REMARKS = spltrecmast(32).Replace("'", "''").Replace("$*$", ",")
             Dim RFDRETDATE As String
-            Dim dateString2 As DateTime
+            Dim returnDate As DateTime
             RFDRETDATE = spltrecmast(33) & " " & TimeOfDay.ToString("hh:mm:ss tt")
-            _genFun.ConvertToDate(RFDRETDATE, dateString2, "dd/MM/yyyy hh:mm:ss tt")
-            billrfdto.RFD_RETDATE = dateString2
+            _genFun.ConvertToDate(RFDRETDATE, returnDate, "dd/MM/yyyy hh:mm:ss tt")
+            billrfdto.RFD_RETDATE = returnDate
             billrfdto.RFC_RETUSCODE = spltrecmast(34)
             billrfdto.RFC_RETCNCODE = spltrecmast(35)
             billrfdto.RPN_RTACTCREDIT = spltrecmast(36)
@@ -739,7 +735,7 @@ Public Class OP_BillRefund
 
                 spltDtls = RecData.Split(",")
                 billrfddtl = New BillRefundDto
-                If FormatNumber(spltDtls(11).ToString(), _decimalvalue, , , TriState.False) = FormatNumber("0", _decimalvalue, , , TriState.False) Then
+                If FormatNumber(spltDtls(11), _decimalvalue, , , TriState.False) = FormatNumber("0", _decimalvalue, , , TriState.False) Then
 
                 Else
 
@@ -807,12 +803,12 @@ Public Class OP_BillRefund
             AmtBillRefundedSoFar = New OPBillBLL().GetAmountBillRefund(billrfdto.RPC_SLNO)
             TotalRefundPayable = New OPBillBLL().GetAmountBilled(billrfdto.RPC_SLNO)
 
-            Loginstatus = "Y"
+            balanceAvailable = "Y"
             If AmtBillRefundedSoFar >= TotalRefundPayable Then
-                Loginstatus = "N"
+                balanceAvailable = "N"
             End If
 
-            dataMap.Add("BalanceAvailable", Loginstatus)
+            dataMap.Add("BalanceAvailable", balanceAvailable)
 
 
             Return dataMap
@@ -827,25 +823,23 @@ Public Class OP_BillRefund
 #Region "Search Bill Refund"
     Protected Sub setsearchvalueBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles setsearchvalueBtn.Click
         Dim billBLL As New OPBillBLL
-        Dim cnt As Integer = 0
         Dim dtrefundtype As New DataTable
         Dim row As DataRow
-        Dim strbill As String = ""
-        Dim refSrv As String
-        Dim ccode As String
+        Dim copayBasedOn As String
+        Dim refundUser As String
         dtrefundtype.Columns.Add("desc")
         dtrefundtype.Columns.Add("value")
 
 
         Dim dt As DataTable = billBLL.Get_Searchpatref(hdnrfcslno.Value)
         If dt.Rows.Count > 0 Then
-            refSrv = dt.Rows(0).Item("RPC_COPERBASEDON").ToString
+            copayBasedOn = dt.Rows(0).Item("RPC_COPERBASEDON").ToString
 
-            If refSrv = "N" Then
+            If copayBasedOn = "N" Then
                 _genFun.RunScript(Me, "$('#DivCopayNet').show(); $('#DivCopayGross').hide();$('#DivDiscountAftCopay').hide();", True)
-            ElseIf refSrv = "G" Then
+            ElseIf copayBasedOn = "G" Then
                 _genFun.RunScript(Me, "$('#DivCopayGross').show(); $('#DivCopayNet').hide();$('#DivDiscountAftCopay').hide();", True)
-            ElseIf refSrv = "D" Then
+            ElseIf copayBasedOn = "D" Then
                 _genFun.RunScript(Me, "$('#DivDiscountAftCopay').show(); $('#DivCopayNet').hide();$('#DivCopayGross').hide();", True)
             End If
 
@@ -899,7 +893,7 @@ Public Class OP_BillRefund
             ddlBillSerial.DataBind()
             ddlBillSerial.SelectedValue = dt.Rows(0).Item("bl_code")
             txtBill.Text = dt.Rows(0).Item("RP_NO").ToString()
-            ccode = dt.Rows(0).Item("US_CODE").ToString
+            refundUser = dt.Rows(0).Item("US_CODE").ToString
             txtBillDate.Value = _genFun.GetDateString(pddate, "dd/MM/yyyy")
             txtRefund.Value = dt.Rows(0).Item("RF_NO").ToString
             txtDate.Value = _genFun.GetDateString(rfddate, "dd/MM/yyyy")
@@ -953,11 +947,11 @@ Public Class OP_BillRefund
             lblFinalAmount.InnerHtml = FormatNumber(CDec(lblNetAmnt.InnerHtml) + CDec(lblTax.InnerHtml), hdndecimal.Value, , , TriState.False)
 
 
-            Dim dateString As DateTime
-            _genFun.ConvertToDate(txtDate.Value, dateString, "dd/MM/yyyy")
+            Dim refundDate As DateTime
+            _genFun.ConvertToDate(txtDate.Value, refundDate, "dd/MM/yyyy")
 
 
-            Dim dayclosed As Integer = New OPBillBLL().GetOPDayClose(hdnrfcslno.Value, Session("OpCounter").ToString(), ccode, dateString)
+            Dim dayclosed As Integer = New OPBillBLL().GetOPDayClose(hdnrfcslno.Value, Session("OpCounter").ToString(), refundUser, refundDate)
             hdndayclose.Value = dayclosed
             If billBLL.GetAmountBillRefund(dt.Rows(0).Item("RPC_SLNO").ToString()) >= CDec(dt.Rows(0).Item("TOTALBILLED").ToString()) Then
                 hidBalanceAvailable.Value = "N"
@@ -1011,8 +1005,6 @@ Public Class OP_BillRefund
         Dim userRights As New UserRightsDto
         Dim MenuBLL As New MenuBLL
         Dim dt As New DataTable
-        Dim strric As New System.Text.StringBuilder
-        Dim _strMenuID As String = ""
         dt = MenuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "OP", "S", "")
         Dim UserProfDal As New UserProfileDAL
         userRights = UserProfDal.GetUserRightsByUniqueid(Session("UserCode"), "OP", "OPBILLREFUND", Session("HoCode"))
@@ -1052,7 +1044,6 @@ Public Class OP_BillRefund
         Dim spltrectran() As String
         Dim RfcSLno As String
         Dim lstBillRfndDto As New List(Of BillRefundDto)
-        Dim mlogin As Boolean = False
         Dim _arrRefundrectrans As New ArrayList
         Try
             ' Only a signed-in user with the cancel right (as EditDelRights gives it) cancels, in that user's name.
@@ -1063,10 +1054,10 @@ Public Class OP_BillRefund
                 Return dataMap
             End If
             spltrectran = paramData("refreceiptdetl").ToString().Split(":")
-            Dim RfcNo As String
-            For Each RfcNo In spltrectran
-                If RfcNo <> "" Then
-                    _arrRefundrectrans.Add(RfcNo)
+            Dim detailRow As String
+            For Each detailRow In spltrectran
+                If detailRow <> "" Then
+                    _arrRefundrectrans.Add(detailRow)
                 End If
             Next
 
