@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 Imports Xunit
 
-''' <summary>J2 (find a bill), J3 (its refundable items) and J9 (opened from the receipt refund screen).</summary>
+''' <summary>Finding a bill, loading its refundable items, and opening the screen from the receipt refund screen.</summary>
 Public Class BillTests
     Private Shared Function Bill(ByVal rpno As String, Optional ByVal billType As String = "C", Optional ByVal refundType As String = "C") As Dictionary(Of String, String)
         Return New Dictionary(Of String, String) From {{"rpno", rpno}, {"blcode", "TS"}, {"billtype", billType}, {"rpddate", "09/02/2026"}, {"reftype", refundType}, {"from", ""}}

@@ -1,7 +1,7 @@
 Imports System.Net
 Imports Xunit
 
-''' <summary>J10 (not signed in), J1 (open the screen) and J8 (swipe machine's bank).</summary>
+''' <summary>Not signed in, opening the screen, and a swipe machine's bank.</summary>
 Public Class PageTests
     <Fact>
     Public Sub WithoutSessionGoesToSignInAndWithOneShowsTheScreen()

@@ -1,7 +1,7 @@
 Imports System.Web.Script.Serialization
 Imports Xunit
 
-''' <summary>J5 (list saved refunds by date), J6 (view / print one) and J7 (cancel one).</summary>
+''' <summary>Listing saved refunds by date, viewing or printing one, and cancelling one.</summary>
 Public Class RefundTests
     Private Shared Function List(ByVal s As Site, ByVal fromDate As String, ByVal toDate As String) As List(Of String)
         Dim json As String = s.Client.GetStringAsync("/OP/OPAjaxRequest.aspx?ReqType=OP_BillingRefundList&MhCode=T1&FromDate=" & fromDate & "&ToDate=" & toDate).Result

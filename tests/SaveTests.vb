@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>J4: SaveRecieptRefund with the master (fields 0-49) and rows (fields 0-23) in the order the page's script sends them.</summary>
+''' <summary>Saving a refund: SaveRecieptRefund with the master (fields 0-49) and rows (fields 0-23) in the order the page's script sends them.</summary>
 Public Class SaveTests
     Private Shared Function Master(ByVal ho As String, ByVal rpcSlno As String, ByVal gross As String, ByVal user As String, ByVal shiftNeeded As String) As String
         Dim f() As String = Enumerable.Repeat("", 50).ToArray()
