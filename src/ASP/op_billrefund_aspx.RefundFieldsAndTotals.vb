@@ -324,22 +324,20 @@ Partial Public Class op_billrefund_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control6(__ctrl As Control)
         Dim serialLiteral As DataBoundLiteralControl = __BuildControl__control7()
-        Dim countField, codeField As HtmlInputHidden
         Dim parser As IParserAccessor = __ctrl
         parser.AddParsedSubObject(serialLiteral)
-        countField = __BuildControl__control8()
+        Dim countField As HtmlInputHidden = __BuildControl__control8()
         parser.AddParsedSubObject(countField)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-        codeField = __BuildControl__control9()
+        Dim codeField As HtmlInputHidden = __BuildControl__control9()
         parser.AddParsedSubObject(codeField)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
     End Sub
 
     <DebuggerNonUserCode()>
     Public Function __ExtractValues__control6(__container As Control) As IOrderedDictionary
-        Dim values As OrderedDictionary
         Dim countField As HtmlInputHidden = DirectCast(__container.FindControl("hdnrpccnt"), HtmlInputHidden)
-        values = New OrderedDictionary()
+        Dim values As New OrderedDictionary()
         If countField IsNot Nothing Then
             values("rpc_cnt") = countField.Value
         End If
@@ -429,10 +427,9 @@ Partial Public Class op_billrefund_aspx
 
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control19(__ctrl As Control)
-        Dim refundLabel As Label
         Dim parser As IParserAccessor = __ctrl
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-        refundLabel = __BuildControl__control20()
+        Dim refundLabel As Label = __BuildControl__control20()
         parser.AddParsedSubObject(refundLabel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
     End Sub
